@@ -75,6 +75,10 @@ Public Class frmUebersicht
 
     End Sub
 
+    Private Sub SchliessenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SchliessenToolStripMenuItem.Click
+        Me.TSBtnQuit_Click(sender, e)
+    End Sub
+
 
     Private Sub TreeStruktur_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeStruktur.AfterSelect
         Try
