@@ -16,6 +16,18 @@ Module Testdaten
         Generic_Event_Handler = New _Generic_Event_Handler.Generic_Event_Handler
     End Sub
 
+    ''' <summary>Unit 2 under unit 1; employees who work in the month (2 in unit 2, 4 in unit 1)
+    ''' and who do not (1 enters next month, 3 left last month).</summary>
+    Sub Beispieldaten()
+        Ausfuehren("insert into organisationseinheit (organisationseinheitnr, parentnr, bezeichnung) values (2, 1, 'Informatik')")
+        Mitarbeiter_anlegen(2, 2, "Aebi", Monat.AddYears(-1), DBNull.Value)
+        Mitarbeiter_anlegen(1, 1, "Brun", Monat.AddMonths(1), DBNull.Value)
+        Mitarbeiter_anlegen(3, 2, "Cina", Monat.AddYears(-1), Monat.AddDays(-1))
+        Mitarbeiter_anlegen(4, 1, "Dubs", Monat.AddMonths(1).AddDays(-1), Monat)
+        Ausfuehren("update key_tabelle set keynr = 2 where tabelle = 'Organisationseinheit'")
+        Ausfuehren("insert into key_tabelle values ('Mitarbeiter', 4)")
+    End Sub
+
     ''' <summary>Runs sql with the values as @p0, @p1, ... and returns the first value read.</summary>
     Function Ausfuehren(ByVal sql As String, ByVal ParamArray werte() As Object) As Object
         Using cmd As New NpgsqlCommand(sql, conn)

@@ -2,11 +2,7 @@
 Public Class UebersichtTests
     Public Sub New()
         Datenbank_neu()
-        Ausfuehren("insert into organisationseinheit (organisationseinheitnr, parentnr, bezeichnung) values (2, 1, 'Informatik')")
-        Mitarbeiter_anlegen(2, 2, "Aebi", Monat.AddYears(-1), DBNull.Value)
-        Mitarbeiter_anlegen(1, 1, "Brun", Monat.AddMonths(1), DBNull.Value)
-        Mitarbeiter_anlegen(3, 2, "Cina", Monat.AddYears(-1), Monat.AddDays(-1))
-        Mitarbeiter_anlegen(4, 1, "Dubs", Monat.AddMonths(1).AddDays(-1), Monat)
+        Beispieldaten()
     End Sub
 
     <Fact>
