@@ -129,6 +129,8 @@ Namespace C1.Win.C1TrueDBGrid
         Public ReadOnly Property Images As New List(Of Image)
         Public ReadOnly Property PreviewInfo As New PreviewInfo
         Public ReadOnly Property PrintInfo As New PrintInfo
+        Friend ReadOnly CellTipWindow As New ToolTip
+        Private newRowPending As Boolean
 
         Public Property AllowAddNew As Boolean
             Get
@@ -165,18 +167,24 @@ Namespace C1.Win.C1TrueDBGrid
             MyBase.OnCellEndEdit(e)
             RaiseEvent AfterColUpdate(Me, New ColEventArgs(e.ColumnIndex))
             Binding.EndCurrentEdit()
+            newRowPending = False
         End Sub
 
+        ''' <summary>Mono's DataGridView adds a new row to the list here each time the current
+        ''' cell moves within the new row; it is added once, until an edit commits it.</summary>
         Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+            If newRowPending Then Exit Sub
+            newRowPending = True
             MyBase.OnUserAddedRow(e)
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
 
-        Protected Overrides Sub OnCellToolTipTextNeeded(ByVal e As DataGridViewCellToolTipTextNeededEventArgs)
-            MyBase.OnCellToolTipTextNeeded(e)
+        ''' <summary>Mono's DataGridView shows no cell tips, so the grid shows FetchCellTips' tip itself.</summary>
+        Protected Overrides Sub OnCellMouseEnter(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnCellMouseEnter(e)
             Dim tip As New FetchCellTipsEventArgs(e.ColumnIndex)
             RaiseEvent FetchCellTips(Me, tip)
-            e.ToolTipText = tip.CellTip
+            CellTipWindow.SetToolTip(Me, tip.CellTip)
         End Sub
     End Class
 
