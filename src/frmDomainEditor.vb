@@ -133,12 +133,13 @@ Public Class frmDomainEditor
         ' Jahrestabelle: Arbeitstage berechnen
         If tablename = "Jahrestabelle" Then
             ' Arbeitstage = Plantage * Faktor_Prod_Tage of the Faktoren row whose Eintragnr equals
-            ' Faktornr, e.g. 20 * 0.9 = 18. If no row matches, Arbeitstage keeps its old value.
+            ' Faktornr, e.g. 20 * 0.9 = 18. If no row matches, or Plantage or Faktornr of a new row
+            ' is still unset, Arbeitstage keeps its old value.
             ' This runs after every column edit, not only edits to Plantage.
-            If ((Me.C1Daten.Columns("Plantage").Value) > 0) Then
+            If Not IsDBNull(Me.C1Daten.Columns("Plantage").Value) AndAlso Me.C1Daten.Columns("Plantage").Value > 0 Then
                 Dim row As DataRow
                 For Each row In faktoren.Tabledata.Tables(0).Rows
-                    If row("Eintragnr") = Me.C1Daten.Columns("Faktornr").Value Then
+                    If row("Eintragnr").Equals(Me.C1Daten.Columns("Faktornr").Value) Then
                         Me.C1Daten.Columns("Arbeitstage").Value = _
                             Me.C1Daten.Columns("Plantage").Value * row("Faktor_Prod_Tage")
                     End If

@@ -83,6 +83,11 @@ Public Class EditorTests
         Dim jahre As frmDomainEditor = Oeffnen(uebersicht.JahrestabelleToolStripMenuItem)
         Eingeben(jahre, 0, "plantage", "20")
         Assert.Equal(18D, CDec(jahre.C1Daten.Columns("Arbeitstage").Value))
+        ' A new row: Plantage and Faktornr are unset until entered.
+        Eingeben(jahre, 1, "jahr", "2027")
+        Eingeben(jahre, 1, "plantage", "10")
+        Eingeben(jahre, 1, "faktornr", "1")
+        Assert.Equal(9D, CDec(jahre.C1Daten.Columns("Arbeitstage").Value))
         jahre.TSBtnSave.PerformClick()
         jahre.Close()
     End Sub
