@@ -131,6 +131,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public ReadOnly Property PrintInfo As New PrintInfo
         Friend ReadOnly CellTipWindow As New ToolTip
         Private newRowPending As Boolean
+        Private zielspalte As Integer
 
         Public Property AllowAddNew As Boolean
             Get
@@ -170,12 +171,21 @@ Namespace C1.Win.C1TrueDBGrid
             newRowPending = False
         End Sub
 
+        Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean,
+                                                               ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+            zielspalte = columnIndex
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        End Function
+
         ''' <summary>Mono's DataGridView adds a new row to the list here each time the current
         ''' cell moves within the new row; it is added once, until an edit commits it.</summary>
         Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
             If newRowPending Then Exit Sub
             newRowPending = True
+            Dim spalte As Integer = zielspalte
             MyBase.OnUserAddedRow(e)
+            ' In an empty list, adding the row moves the current cell to the first column.
+            If CurrentCellAddress.X <> spalte Then CurrentCell = CurrentRow.Cells(spalte)
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
 
