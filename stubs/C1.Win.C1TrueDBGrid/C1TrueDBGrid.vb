@@ -131,7 +131,7 @@ Namespace C1.Win.C1TrueDBGrid
         Public ReadOnly Property PrintInfo As New PrintInfo
         Friend ReadOnly CellTipWindow As New ToolTip
         Private newRowPending As Boolean
-        Private zielspalte As Integer
+        Private targetColumn As Integer
 
         Public Property AllowAddNew As Boolean
             Get
@@ -173,7 +173,7 @@ Namespace C1.Win.C1TrueDBGrid
 
         Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean,
                                                                ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
-            zielspalte = columnIndex
+            targetColumn = columnIndex
             Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
         End Function
 
@@ -182,10 +182,10 @@ Namespace C1.Win.C1TrueDBGrid
         Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
             If newRowPending Then Exit Sub
             newRowPending = True
-            Dim spalte As Integer = zielspalte
+            Dim column As Integer = targetColumn
             MyBase.OnUserAddedRow(e)
             ' In an empty list, adding the row moves the current cell to the first column.
-            If CurrentCellAddress.X <> spalte Then CurrentCell = CurrentRow.Cells(spalte)
+            If CurrentCellAddress.X <> column Then CurrentCell = CurrentRow.Cells(column)
             RaiseEvent AfterInsert(Me, EventArgs.Empty)
         End Sub
 
