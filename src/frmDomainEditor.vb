@@ -208,6 +208,7 @@ Public Class frmDomainEditor
         Jahr = InputBox("Bitte Jahreszahl (z.B: 2013) für die Generierung eingeben")
         If Not IsNumeric(Jahr) Then
             MsgBox("Der eingegebene Wert '" & Jahr & "' ist ungültig.")
+            cls.Dispose()
             Exit Sub
         End If
 
@@ -233,6 +234,7 @@ Public Class frmDomainEditor
             'neue Datenzeile hinzufügen
             Me.Domaintable.Tabledata.Tables(0).Rows.Add(neueZeile)
         Next
+        cls.Dispose()
         ' The grid is unbound and rebound so it shows the added rows, and the column titles are
         ' then applied again to the new binding.
         Me.C1Daten.DataSource = Nothing

@@ -26,9 +26,8 @@ Public Class frmUebersicht
                 TreeStruktur.BeginUpdate()
                 TreeStruktur.Nodes.Clear()
                 uebersicht.Load_Treeview(TreeStruktur, CType(ToolStripLabelper.Text, Date))
-                ' If Load_Treeview adds no nodes, Nodes(0) throws and control passes to the Catch
-                ' branch.
-                TreeStruktur.SelectedNode = TreeStruktur.Nodes(0)
+                ' If Load_Treeview adds no nodes, the tree stays empty and nothing is selected.
+                If TreeStruktur.Nodes.Count > 0 Then TreeStruktur.SelectedNode = TreeStruktur.Nodes(0)
                 TreeStruktur.ExpandAll()
 
                 ' SelectedNode may be Nothing here, so a failure in EnsureVisible is ignored.
@@ -45,22 +44,25 @@ Public Class frmUebersicht
         Catch
 
             ' Replacing a WithEvents field moves its Handles clauses to the new TreeView, so
-            ' AfterSelect and NodeMouseClick follow it.
+            ' AfterSelect and NodeMouseClick follow it. The old tree is disposed, which also takes it
+            ' out of Panel1.
+            TreeStruktur.Dispose()
             TreeStruktur = New TreeView()
             If IsDate(ToolStripLabelper.Text) = True Then
 
                 TreeStruktur.BeginUpdate()
                 TreeStruktur.Nodes.Clear()
                 uebersicht.Load_Treeview(TreeStruktur, CType(ToolStripLabelper.Text, Date))
-                TreeStruktur.SelectedNode = TreeStruktur.Nodes(0)
+                If TreeStruktur.Nodes.Count > 0 Then TreeStruktur.SelectedNode = TreeStruktur.Nodes(0)
                 TreeStruktur.ExpandAll()
                 TreeStruktur.EndUpdate()
 
-                ' The new tree has to be added to Panel1, docked and given the image list here,
-                ' because the designer only set these on the first instance.
+                ' The new tree has to be added to Panel1, docked and given the image list and the
+                ' context menu here, because the designer only set these on the first instance.
                 SplitContainer1.Panel1.Controls.Add(TreeStruktur)
                 TreeStruktur.Dock = DockStyle.Fill
                 TreeStruktur.ImageList = ImageList1
+                TreeStruktur.ContextMenuStrip = ctxMenuStruktur
                 Try
 
                     TreeStruktur.SelectedNode.EnsureVisible()
@@ -224,8 +226,9 @@ Public Class frmUebersicht
 
     Private Sub ctxMenuStruktur_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctxMenuStruktur.Opening
         ' Items(0) and Items(1) are the new-unit and new-employee entries in designer order.
-        ' Reordering the menu breaks this. Employee nodes cannot be parents.
-        If TreeStruktur.SelectedNode.Tag.ToString.Substring(0, 2) = "MA" Then
+        ' Reordering the menu breaks this. Employee nodes cannot be parents, and with no node
+        ' selected (an empty tree) there is no parent either.
+        If TreeStruktur.SelectedNode Is Nothing OrElse TreeStruktur.SelectedNode.Tag.ToString.Substring(0, 2) = "MA" Then
             ctxMenuStruktur.Items(0).Enabled = False
             ctxMenuStruktur.Items(1).Enabled = False
         Else

@@ -55,6 +55,14 @@ Public Class UebersichtTests
             f.TSBtnPrevious.PerformClick()
             Assert.Equal(Monat.AddMonths(-1), CDate(f.ToolStripLabelper.Text))
             Assert.Equal({"MA_2", "MA_3"}, Tags(f.TreeStruktur.Nodes(0).Nodes(0).Nodes))
+            ' A refresh that fails once puts a new tree in the old one's place.
+            Dim alt As TreeView = f.TreeStruktur
+            AddHandler alt.AfterSelect, Sub() Throw New InvalidOperationException()
+            f.TSBtnNext.PerformClick()
+            Assert.True(alt.IsDisposed)
+            Assert.Equal({f.TreeStruktur}, f.SplitContainer1.Panel1.Controls.Cast(Of Control)())
+            Assert.Same(f.ctxMenuStruktur, f.TreeStruktur.ContextMenuStrip)
+            Assert.Equal({"OE_2", "MA_4"}, Tags(f.TreeStruktur.Nodes(0).Nodes))
         End Using
     End Sub
 
@@ -82,6 +90,15 @@ Public Class UebersichtTests
             f.ctxMenuStruktur.Show(f.TreeStruktur, 0, 0)
             Assert.True(f.NeueOrganisationseinheitToolStripMenuItem.Enabled)
             Assert.True(f.NeuerMitarbeiterToolStripMenuItem.Enabled)
+            f.ctxMenuStruktur.Close()
+        End Using
+        ' With no units the tree starts empty, and the menu offers nothing.
+        Ausfuehren("delete from organisationseinheit")
+        Using f As New frmUebersicht
+            f.Show()
+            Assert.Empty(f.TreeStruktur.Nodes)
+            f.ctxMenuStruktur.Show(f.TreeStruktur, 0, 0)
+            Assert.False(f.NeueOrganisationseinheitToolStripMenuItem.Enabled)
             f.ctxMenuStruktur.Close()
         End Using
     End Sub
