@@ -97,7 +97,6 @@ Public Class frmDomainEditor
     Private Sub C1Daten_AfterColUpdate(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.ColEventArgs) Handles C1Daten.AfterColUpdate
         Dim cls As _KPI.DB.clsMyKey_Tabelle
         Dim dbkey As Long
-        Dim ruwert As Double
         'Mutations- und Erstelldatum und MitarbeiterNr setzen
         Try
             Dim spaltennr As Integer

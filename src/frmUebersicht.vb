@@ -153,7 +153,6 @@ Public Class frmUebersicht
         Try
             ' The rebuilt tree is searched for the saved key. Any failure here leaves the first
             ' node selected.
-            Dim node As New TreeNode
             TreeStruktur.SelectedNode = uebersicht.FindNode(TreeStruktur.Nodes, Keyvalue, "")
 
         Catch
